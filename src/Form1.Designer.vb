@@ -130,6 +130,7 @@ Partial Class Form1
         '
         'marylandcounty
         '
+        Me.marylandcounty.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.marylandcounty.FormattingEnabled = True
         Me.marylandcounty.Location = New System.Drawing.Point(226, 232)
         Me.marylandcounty.Name = "marylandcounty"

@@ -11,10 +11,14 @@ Public Class Form1Tests
         Return form.Controls(name)
     End Function
 
-    ''' <summary>Fills the fields as a user does, clicks Calculate and reads the three results.</summary>
+    ''' <summary>
+    ''' Fills the fields as a user does, clicks Calculate and reads the three results. A typed county is
+    ''' sent to the county box as the keyboard sends it, one WM_CHAR (&H102) message a character.
+    ''' </summary>
     Private Shared Function Calculate(salary As String, periods As String, status As Integer,
                                       federalAllowances As String, county As Integer,
-                                      marylandAllowances As String) As String()
+                                      marylandAllowances As String,
+                                      Optional typedCounty As String = "") As String()
         Using form As New vb_wh32.Form1()
             form.Show()
             Field(form, "grosspay").Text = salary
@@ -22,6 +26,10 @@ Public Class Form1Tests
             CType(Field(form, "federalfilingstatus"), ComboBox).SelectedIndex = status
             Field(form, "federalallowances").Text = federalAllowances
             CType(Field(form, "marylandcounty"), ComboBox).SelectedIndex = county
+            For Each key In typedCounty
+                Field(form, "marylandcounty").WindowTarget.OnMessage(
+                    Message.Create(Field(form, "marylandcounty").Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero))
+            Next
             Field(form, "marylandallowances").Text = marylandAllowances
             CType(Field(form, "Button1"), Button).PerformClick()
             Return {Field(form, "federalwithholding").Text, Field(form, "statewithholding").Text,
@@ -46,6 +54,8 @@ Public Class Form1Tests
     Public Sub CalculateShowsOnePayPeriodsWithholding()
         ' 1000 a period, 26 periods, Single, 1 allowance, Montgomery (entry 15), 1 Maryland allowance.
         Assert.Equal({"81.33", "35.98", "25.60"}, Calculate("1000", "26", 0, "1", 15, "1"))
+        ' Typing the county's name into the box still chooses a county from the list.
+        Assert.Equal({"81.33", "35.98", "25.60"}, Calculate("1000", "26", 0, "1", 1, "1", "Montgomery"))
     End Sub
 
     <Fact>
