@@ -25,10 +25,10 @@ Public Class Form1Tests
             Field(form, "ppperyear").Text = periods
             CType(Field(form, "federalfilingstatus"), ComboBox).SelectedIndex = status
             Field(form, "federalallowances").Text = federalAllowances
-            CType(Field(form, "marylandcounty"), ComboBox).SelectedIndex = county
+            Dim countyBox = CType(Field(form, "marylandcounty"), ComboBox)
+            countyBox.SelectedIndex = county
             For Each key In typedCounty
-                Field(form, "marylandcounty").WindowTarget.OnMessage(
-                    Message.Create(Field(form, "marylandcounty").Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero))
+                countyBox.WindowTarget.OnMessage(Message.Create(countyBox.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero))
             Next
             Field(form, "marylandallowances").Text = marylandAllowances
             CType(Field(form, "Button1"), Button).PerformClick()
