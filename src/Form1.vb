@@ -5,7 +5,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim exponent As Integer
+        Dim entry As Integer
         Dim temp As Integer
         Dim id As WITHHOLDING_TAXBODY_ID
         Dim query_text As String
@@ -24,14 +24,14 @@ Public Class Form1
         ' loop.
         temp = WH32_Get_Prompt(id, query_text)
         number_of_entries = id.number_of_entries
-        For exponent = 0 To number_of_entries - 1
-            id.desired_entry = exponent
+        For entry = 0 To number_of_entries - 1
+            id.desired_entry = entry
             temp = WH32_Get_Prompt(id, query_text)
             marylandcounty.Items.Add(query_text)
             ' county_calc_number is filled in the same order as the marylandcounty items, so a
             ' list index from the combo box looks up that county's calc number.
-            county_calc_number(exponent) = id.calc_number
-        Next exponent
+            county_calc_number(entry) = id.calc_number
+        Next entry
 
         ' This needs at least two entries from the library, or setting SelectedIndex throws.
         marylandcounty.SelectedIndex = 1
