@@ -17,7 +17,7 @@ Public Class Form1
 
         query_text = "                                                      "
         ' This state number must match state.state_number in Button1_Click.
-        id.state = 25
+        id.state = WH32_MARYLAND
         id.muni_type = 0
         id.desired_entry = 0
         ' This first call only learns id.number_of_entries. Entry 0 is fetched again inside the
@@ -118,10 +118,10 @@ Public Class Form1
         ' Any text other than "Single" uses table 1, including text typed into the box.
         If federalfilingstatus.Text = "Single" Then
 
-            federal.federal_table = 0
+            federal.federal_table = FEDERAL_STATUS_SINGLE
         Else
 
-            federal.federal_table = 1
+            federal.federal_table = FEDERAL_STATUS_MARRIED
         End If
 
         ' Val gives 0 for blank or non-numeric text. CInt rounds halves to even, so "26.5" gives
@@ -131,7 +131,7 @@ Public Class Form1
         federal.federal_exemptions = CInt(Val(federalallowances.Text))
 
         state.state_taxable_pay = Val(grosspay.Text)
-        state.state_number = 25
+        state.state_number = WH32_MARYLAND
         state.state_period = CInt(Val(ppperyear.Text))
         state.state_allowances = CInt(Val(marylandallowances.Text))
 
