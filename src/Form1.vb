@@ -6,7 +6,6 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim entry As Integer
-        Dim temp As Integer
         Dim id As WITHHOLDING_TAXBODY_ID
         Dim query_text As String
         Dim number_of_entries As Integer
@@ -22,11 +21,11 @@ Public Class Form1
         id.desired_entry = 0
         ' This first call only learns id.number_of_entries. Entry 0 is fetched again inside the
         ' loop.
-        temp = WH32_Get_Prompt(id, query_text)
+        WH32_Get_Prompt(id, query_text)
         number_of_entries = id.number_of_entries
         For entry = 0 To number_of_entries - 1
             id.desired_entry = entry
-            temp = WH32_Get_Prompt(id, query_text)
+            WH32_Get_Prompt(id, query_text)
             marylandcounty.Items.Add(query_text)
             ' county_calc_number is filled in the same order as the marylandcounty items, so a
             ' list index from the combo box looks up that county's calc number.
@@ -43,9 +42,6 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim temp As Integer
-        Dim amount As Double
-        Dim county As Integer
         Dim local As LOCAL_WITHHOLDING_STRUC
         Dim state As STATE_WITHHOLDING_STRUC
         Dim federal As FEDERAL_WITHHOLDING_STRUC
@@ -141,19 +137,15 @@ Public Class Form1
         local.muni_type = 0
         ' SelectedIndex is -1 when no list item is selected, and -1 is not a valid index into
         ' county_calc_number.
-        county = marylandcounty.SelectedIndex
-        local.number = county_calc_number(county)
+        local.number = county_calc_number(marylandcounty.SelectedIndex)
         local.allowances = CInt(Val(marylandallowances.Text))
         ' The withheld amounts come back in the three structures, so they are read only after this
         ' call.
-        temp = WH32_Calc_Local(1, federal, state, local)
+        WH32_Calc_Local(1, federal, state, local)
 
-        amount = federal.federal_withhold_amount
         ' FormatNumber with 2 shows 1234.5 as "1,234.50".
-        federalwithholding.Text = FormatNumber(amount, 2)
-        amount = state.state_withhold_amount
-        statewithholding.Text = FormatNumber(amount, 2)
-        amount = local.withhold_amount
-        localwithholding.Text = FormatNumber(amount, 2)
+        federalwithholding.Text = FormatNumber(federal.federal_withhold_amount, 2)
+        statewithholding.Text = FormatNumber(state.state_withhold_amount, 2)
+        localwithholding.Text = FormatNumber(local.withhold_amount, 2)
     End Sub
 End Class
